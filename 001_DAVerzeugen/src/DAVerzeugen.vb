@@ -206,7 +206,10 @@ Public Class DAVerzeugen
         dgvDAV.DataSource = Ds.Tables(0)
 
         DsKopfdaten.ReadXml(sKopfdatenXML)
+        ' Mono's DataGridView throws when a DataSource is bound while the columns size to AllCells.
+        dgvKopfdaten.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         dgvKopfdaten.DataSource = DsKopfdaten.Tables(0)
+        dgvKopfdaten.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
     End Sub
 
     Private Sub DatenSchreiben()
