@@ -212,11 +212,12 @@ Public Class DAVerzeugen
         dgvKopfdaten.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
     End Sub
 
+    ' The schema is written with the rows, so an empty table or an empty column still loads.
     Private Sub DatenSchreiben()
-        Ds.WriteXml(sDAVxml)
+        Ds.WriteXml(sDAVxml, XmlWriteMode.WriteSchema)
     End Sub
     Private Sub KopfdatenSchreiben()
-        DsKopfdaten.WriteXml(sKopfdatenXML)
+        DsKopfdaten.WriteXml(sKopfdatenXML, XmlWriteMode.WriteSchema)
     End Sub
 
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
@@ -232,6 +233,9 @@ Public Class DAVerzeugen
             Dim arZeile() As String = CStr(Clipboard.GetDataObject.GetData(DataFormats.Text)).Split(NewLine, StringSplitOptions.RemoveEmptyEntries)
             Dim arTab() As String
             Dim newRow As DataRow
+            ' Mono's DataGridView misses a row added to an empty table while its new-row
+            ' placeholder is shown, so the placeholder is off during the paste.
+            dgvDAV.AllowUserToAddRows = False
 
             For i = 0 To arZeile.Length - 1
                 ' Each line needs at least ten tab-separated fields, and extra fields are ignored.
@@ -254,6 +258,7 @@ Public Class DAVerzeugen
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+        dgvDAV.AllowUserToAddRows = True
 
     End Sub
 
