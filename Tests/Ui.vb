@@ -34,10 +34,10 @@ Friend NotInheritable Class Ui
     End Function
 
     Private Shared Sub Tick(sender As Object, e As EventArgs)
-        Answered.RemoveAll(Function(f) Not f.Visible)
         Dim dlg = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Answered.Contains(f))
         If dlg Is Nothing Then Return
         Answered.Add(dlg)
+        AddHandler dlg.VisibleChanged, Sub() Answered.Remove(dlg)
         Dim text = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         Seen.Add(dlg.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(dlg))))
         If Answers.Count = 0 Then
@@ -91,6 +91,7 @@ Friend NotInheritable Class Ui
         Return Sub(f)
                    Dim swatch = All(Of Control)(f).First(Function(c) c.GetType().Name = "SmallColorControl" AndAlso
                        CType(c.GetType().GetField("internalcolor", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c), Color).ToArgb() = color.ToArgb())
+                   GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(swatch, {EventArgs.Empty})
                    GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(swatch, {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
                    Click("OK")(f)
                End Sub

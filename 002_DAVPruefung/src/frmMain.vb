@@ -648,6 +648,7 @@ Public Class frmMain
 
     Private Sub suchen()
         Dim Suchstart As Integer 'legt fest, ab welcher stelle gesucht wird
+        Dim Fundstelle As Integer
         Dim OsuchForm As New dlgsuchen
         ' The last search word is offered again; open() resets it to empty.
         OsuchForm.txtSearch.Text = sSuchwort
@@ -656,13 +657,15 @@ Public Class frmMain
             ' When the box is checked the search starts at the top and ignores case. Otherwise it
             ' continues after the current selection and matches case.
             If OsuchForm.chkSearch.Checked = True Then
-                oFormDAV.rtbDAV.Find(sSuchwort)
+                Fundstelle = oFormDAV.rtbDAV.Find(sSuchwort)
             Else
                 ' Starting after the selected text keeps a repeated search from finding the same
                 ' hit again.
                 Suchstart = oFormDAV.rtbDAV.SelectionStart + oFormDAV.rtbDAV.SelectedText.Length
-                oFormDAV.rtbDAV.Find(sSuchwort, Suchstart, RichTextBoxFinds.MatchCase)
+                Fundstelle = oFormDAV.rtbDAV.Find(sSuchwort, Suchstart, RichTextBoxFinds.MatchCase)
             End If
+            ' Mono's Find returns the hit without selecting it.
+            If Fundstelle >= 0 Then oFormDAV.rtbDAV.Select(Fundstelle, sSuchwort.Length)
         End If
 
     End Sub
