@@ -71,7 +71,7 @@ Public Class DAVerzeugenTests
 
     <Fact>
     Public Sub DAVErstellen_SavesBothFilesAndWritesHeaderSeparatorAndRecords()
-        Dim dav = Path.GetTempFileName() & ".dav"
+        Dim dav = Ui.TempFile(".dav")
         SeedHeader("Projekt", "Kanal Nord")
         Ui.Run(Sub()
                    Paste(Record("D", "1234", "", "", "32415000.25", "5720000.50", "0", "54.32", "1", "Rest bleibt"))
@@ -88,7 +88,7 @@ Public Class DAVerzeugenTests
 
     <Fact>
     Public Sub DAVErstellen_CutsLongFieldsAndPadsShortOnes()
-        Dim dav = Path.GetTempFileName() & ".dav"
+        Dim dav = Ui.TempFile(".dav")
         Ui.Run(Sub()
                    Paste(Record("ABC", "1234567890123456", "abcdefghijklmnopq", "123", "1234567890123456", "6543210987654321", "12", "12345678901", "34", "frei lang"),
                          Record("A", "b", "c", "d", "e", "f", "", "", "", ""))

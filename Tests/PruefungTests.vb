@@ -24,10 +24,6 @@ Public Class PruefungTests
         Return type.PadRight(2) & nr1.PadRight(15) & nr2.PadRight(15) & info.PadLeft(2) & x.PadLeft(15) & y.PadLeft(15) & lage & hoehe.PadLeft(10) & hoehenGenauigk
     End Function
 
-    Private Function TempFile(ext As String) As String
-        Return Path.GetTempFileName() & ext
-    End Function
-
     ''' <summary>Answers No to each save prompt that the current logs and text give.</summary>
     Private Sub NoToSavePrompts()
         Dim n = {Log.lsbInhalt.Items.Count, Log.lsbFormat.Items.Count, Dav.TextLength}.Count(Function(c) c > 0)
@@ -41,7 +37,7 @@ Public Class PruefungTests
 
     ''' <summary>Writes the lines to a .dav file and opens it with the toolbar's "DAV öffnen".</summary>
     Friend Function OpenDav(ParamArray lines() As String) As String
-        Dim file = TempFile(".dav")
+        Dim file = Ui.TempFile(".dav")
         IO.File.WriteAllLines(file, lines)
         NoToSavePrompts()
         Ui.Answer(Ui.FileName(file))
@@ -73,7 +69,7 @@ Public Class PruefungTests
 
     <Fact>
     Public Sub Oeffnen_ChecksEachLineAndOffersToSaveWhatIsThere()
-        Dim inhalt = TempFile(".log"), format = TempFile(".log"), text = TempFile(".dav"), file = TempFile(".dav")
+        Dim inhalt = Ui.TempFile(".log"), format = Ui.TempFile(".log"), text = Ui.TempFile(".dav"), file = Ui.TempFile(".dav")
         IO.File.WriteAllLines(file, {"# Kopf", Good, Bad, Good})
         Ui.Run(Sub()
                    OpenDav(Good)
@@ -106,7 +102,7 @@ Public Class PruefungTests
 
     <Fact>
     Public Sub DavSpeichern_WritesTheLinesFromMenuAndToolbar()
-        Dim viaMenu = TempFile(".dav"), viaToolbar = TempFile(".dav")
+        Dim viaMenu = Ui.TempFile(".dav"), viaToolbar = Ui.TempFile(".dav")
         Ui.Run(Sub()
                    OpenDav("# Kopf", Good)
                    Ui.Answer(Ui.FileName(viaMenu), Ui.FileName(viaToolbar))
@@ -119,7 +115,7 @@ Public Class PruefungTests
 
     <Fact>
     Public Sub FormatprotokollSpeichern_WritesTheLeftListFromMenuAndToolbar()
-        Dim viaMenu = TempFile(".log"), viaToolbar = TempFile(".log")
+        Dim viaMenu = Ui.TempFile(".log"), viaToolbar = Ui.TempFile(".log")
         Ui.Run(Sub()
                    OpenDav(Bad, Good, Good)
                    Ui.Answer(Ui.FileName(viaMenu), Ui.FileName(viaToolbar))
@@ -132,7 +128,7 @@ Public Class PruefungTests
 
     <Fact>
     Public Sub InhaltsprotokollSpeichern_WritesTheRightListFromMenuAndToolbar()
-        Dim viaMenu = TempFile(".log"), viaToolbar = TempFile(".log")
+        Dim viaMenu = Ui.TempFile(".log"), viaToolbar = Ui.TempFile(".log")
         Ui.Run(Sub()
                    OpenDav(Bad, Good, Good)
                    Ui.Answer(Ui.FileName(viaMenu), Ui.FileName(viaToolbar))

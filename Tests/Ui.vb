@@ -12,9 +12,18 @@ Friend NotInheritable Class Ui
     ''' <summary>Title and message of each dialog shown during the current test body.</summary>
     Friend Shared ReadOnly Seen As New List(Of String)
     Private Shared Unexpected As String
+    Private Shared Pending As Form, PendingSince As Date
+    Private Shared ReadOnly TempFolder As String = Path.Combine(Path.GetTempPath(), "DAVTests")
     Private Shared ReadOnly Marshal As Control = StartThread()
 
+    ''' <summary>A new file name with the extension in a folder of the tests' own, emptied at each run.</summary>
+    Friend Shared Function TempFile(ext As String) As String
+        Return Path.Combine(TempFolder, Guid.NewGuid().ToString("N") & ext)
+    End Function
+
     Private Shared Function StartThread() As Control
+        If Directory.Exists(TempFolder) Then Directory.Delete(TempFolder, True)
+        Directory.CreateDirectory(TempFolder)
         Dim ready As New ManualResetEvent(False)
         Dim c As Control = Nothing
         Dim t As New Thread(Sub()
@@ -36,15 +45,27 @@ Friend NotInheritable Class Ui
     Private Shared Sub Tick(sender As Object, e As EventArgs)
         Dim dlg = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Answered.Contains(f))
         If dlg Is Nothing Then Return
+        ' Mono's file dialog lists its folder on a worker thread that fails when the dialog closes first.
+        If dlg IsNot Pending Then
+            Pending = dlg
+            PendingSince = Now
+        End If
+        If Now - PendingSince < TimeSpan.FromMilliseconds(300) Then Return
+        Pending = Nothing
         Answered.Add(dlg)
-        AddHandler dlg.VisibleChanged, Sub() Answered.Remove(dlg)
+        AddHandler dlg.VisibleChanged, Sub() If Not dlg.Visible Then Answered.Remove(dlg)
         Dim text = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         Seen.Add(dlg.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(dlg))))
         If Answers.Count = 0 Then
             Unexpected = Seen.Last()
             dlg.DialogResult = DialogResult.Cancel
         Else
-            Answers.Dequeue()(dlg)
+            Try
+                Answers.Dequeue()(dlg)
+            Catch ex As Exception
+                Unexpected = Seen.Last() & " " & ex.Message
+                dlg.DialogResult = DialogResult.Cancel
+            End Try
         End If
     End Sub
 
@@ -59,7 +80,7 @@ Friend NotInheritable Class Ui
                                If Unexpected IsNot Nothing Then Throw New Exception("Unanswered dialog: " & Unexpected)
                                If Answers.Count > 0 Then Throw New Exception(Answers.Count & " queued answers were not used")
                            Catch ex As Exception
-                               err = ExceptionDispatchInfo.Capture(ex)
+                               err = ExceptionDispatchInfo.Capture(If(Unexpected Is Nothing, ex, New Exception("Unanswered dialog: " & Unexpected, ex)))
                            Finally
                                Unexpected = Nothing
                                Answers.Clear()
