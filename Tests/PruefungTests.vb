@@ -100,43 +100,32 @@ Public Class PruefungTests
                End Sub)
     End Sub
 
+    ''' <summary>Opens the lines, saves through the menu item and then the toolbar button, and compares both files.</summary>
+    Private Sub AssertSaved(lines() As String, menu As MenuItem, toolbarText As String, expected() As String)
+        Dim viaMenu = Ui.TempFile(".txt"), viaToolbar = Ui.TempFile(".txt")
+        Ui.Run(Sub()
+                   OpenDav(lines)
+                   Ui.Answer(Ui.FileName(viaMenu), Ui.FileName(viaToolbar))
+                   menu.PerformClick()
+                   ToolbarClick(toolbarText)
+               End Sub)
+        Assert.Equal(expected, IO.File.ReadAllLines(viaMenu))
+        Assert.Equal(expected, IO.File.ReadAllLines(viaToolbar))
+    End Sub
+
     <Fact>
     Public Sub DavSpeichern_WritesTheLinesFromMenuAndToolbar()
-        Dim viaMenu = Ui.TempFile(".dav"), viaToolbar = Ui.TempFile(".dav")
-        Ui.Run(Sub()
-                   OpenDav("# Kopf", Good)
-                   Ui.Answer(Ui.FileName(viaMenu), Ui.FileName(viaToolbar))
-                   Main.mnuDateiDAVSave.PerformClick()
-                   ToolbarClick("DAV Speichern")
-               End Sub)
-        Assert.Equal({"# Kopf", Good, ""}, IO.File.ReadAllLines(viaMenu))
-        Assert.Equal(IO.File.ReadAllLines(viaMenu), IO.File.ReadAllLines(viaToolbar))
+        AssertSaved({"# Kopf", Good}, Main.mnuDateiDAVSave, "DAV Speichern", {"# Kopf", Good, ""})
     End Sub
 
     <Fact>
     Public Sub FormatprotokollSpeichern_WritesTheLeftListFromMenuAndToolbar()
-        Dim viaMenu = Ui.TempFile(".log"), viaToolbar = Ui.TempFile(".log")
-        Ui.Run(Sub()
-                   OpenDav(Bad, Good, Good)
-                   Ui.Answer(Ui.FileName(viaMenu), Ui.FileName(viaToolbar))
-                   Main.mnuDateiFormProtSave.PerformClick()
-                   ToolbarClick("Formatfehlerliste Speichern")
-               End Sub)
-        Assert.Equal({":-( Zeile 00001: Die Deckelnummer fehlt!"}, IO.File.ReadAllLines(viaMenu))
-        Assert.Equal(IO.File.ReadAllLines(viaMenu), IO.File.ReadAllLines(viaToolbar))
+        AssertSaved({Bad, Good, Good}, Main.mnuDateiFormProtSave, "Formatfehlerliste Speichern", {":-( Zeile 00001: Die Deckelnummer fehlt!"})
     End Sub
 
     <Fact>
     Public Sub InhaltsprotokollSpeichern_WritesTheRightListFromMenuAndToolbar()
-        Dim viaMenu = Ui.TempFile(".log"), viaToolbar = Ui.TempFile(".log")
-        Ui.Run(Sub()
-                   OpenDav(Bad, Good, Good)
-                   Ui.Answer(Ui.FileName(viaMenu), Ui.FileName(viaToolbar))
-                   Main.mnuDateiInhaltSave.PerformClick()
-                   ToolbarClick("Inhaltfehlerliste Speichern")
-               End Sub)
-        Assert.Equal({":-( !! Zeile 00003: Punkt D;1;; ist schon vorhanden"}, IO.File.ReadAllLines(viaMenu))
-        Assert.Equal(IO.File.ReadAllLines(viaMenu), IO.File.ReadAllLines(viaToolbar))
+        AssertSaved({Bad, Good, Good}, Main.mnuDateiInhaltSave, "Inhaltfehlerliste Speichern", {":-( !! Zeile 00003: Punkt D;1;; ist schon vorhanden"})
     End Sub
 
     <Fact>
