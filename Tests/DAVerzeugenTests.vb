@@ -31,7 +31,7 @@ Public Class DAVerzeugenTests
     End Sub
 
     Private Function Restart() As DAVerzeugen
-        Ui.Run(Sub() Form.Dispose())
+        Dispose()
         Form = Start()
         Return Form
     End Function
