@@ -120,7 +120,8 @@ Public Class PruefungTests
 
     <Fact>
     Public Sub FormatprotokollSpeichern_WritesTheLeftListFromMenuAndToolbar()
-        AssertSaved({Bad, Good, Good}, Main.mnuDateiFormProtSave, "Formatfehlerliste Speichern", {":-( Zeile 00001: Die Deckelnummer fehlt!"})
+        AssertSaved({Bad, Line("D", "2", "", "", X, Y, "0", "54.32", "9")}, Main.mnuDateiFormProtSave, "Formatfehlerliste Speichern",
+                    {":-( Zeile 00001: Die Deckelnummer fehlt!", ":-( Zeile 00002: Achtung! Kein Vermessungsstatus bei der Höhe"})
     End Sub
 
     <Fact>
