@@ -155,6 +155,50 @@ Public Class DAVerzeugenTests
         Assert.Equal(10, Restart().dgvDAV.Columns.Count)
     End Sub
 
+    ''' <summary>Types the values into the "*" row as the grid receives a user's typing: the current cell moves
+    ''' from the first row onto it, each edit begins, takes the text and ends, Tab goes on, and Return leaves the row.</summary>
+    Private Sub TypeRow(grid As DataGridView, ParamArray values() As String)
+        grid.Focus()
+        grid.CurrentCell = grid.Rows(0).Cells(0)
+        grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(0)
+        For i = 0 To values.Length - 1
+            If values(i) <> "" Then
+                grid.BeginEdit(True)
+                grid.EditingControl.Text = values(i)
+                grid.EndEdit()
+            End If
+            If i < values.Length - 1 Then grid.CurrentCell = grid.CurrentRow.Cells(i + 1)
+        Next
+        grid.CurrentCell = grid.Rows(grid.CurrentRow.Index + 1).Cells(0)
+    End Sub
+
+    <Fact>
+    Public Sub TypedRows_AreSavedAndExportedAfterARestart()
+        Dim dav = Ui.TempFile(".dav")
+        Ui.Run(Sub()
+                   TypeRow(Form.dgvKopfdaten, "Projekt", "Kanal Nord")
+                   Paste(Record("D", "1", "", "", "2", "3", "0", "4", "1", ""), Record("G", "2", "", "", "2", "3", "0", "4", "1", ""))
+                   TypeRow(Form.dgvDAV, "S", "500", "501", "", "32415002", "5720002", "0", "56", "1")
+                   TypeRow(Form.dgvDAV, "A", "600")
+                   Ui.Answer(Ui.Click("OK"), Ui.Click("OK"))
+                   Form.Button5.PerformClick()
+                   Form.Button3.PerformClick()
+               End Sub)
+        Restart()
+        Assert.Equal({"Projekt", "Kanal Nord"}, GridRows(Form.dgvKopfdaten).Single())
+        Assert.Equal({"S", "500", "501", "", "32415002", "5720002", "0", "56", "1", ""}, GridRows(Form.dgvDAV)(2))
+        Ui.Run(Sub()
+                   Ui.Answer(Ui.FileName(dav), Ui.Click("OK"))
+                   Form.Button1.PerformClick()
+               End Sub)
+        Assert.Equal({"#Kanal Nord",
+                      "#--------------------------------------------------------------------------------------",
+                      "D 1                                             2              30         41",
+                      "G 2                                             2              30         41",
+                      "S 500            501                     32415002        57200020        561",
+                      "A 600                                                                       "}, File.ReadAllLines(dav))
+    End Sub
+
     <Fact>
     Public Sub AmEndeAnfuegen_AppendsTenFieldsPerLineAndSkipsBlankLines()
         Ui.Run(Sub()

@@ -39,14 +39,14 @@ Partial Class DAVerzeugen
         Me.InfoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.SaveFileDlg = New System.Windows.Forms.SaveFileDialog()
-        Me.dgvDAV = New System.Windows.Forms.DataGridView()
+        Me.dgvDAV = New DAVGrid()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
         Me.Button4 = New System.Windows.Forms.Button()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Button5 = New System.Windows.Forms.Button()
-        Me.dgvKopfdaten = New System.Windows.Forms.DataGridView()
+        Me.dgvKopfdaten = New DAVGrid()
         Me.PgbStatus = New System.Windows.Forms.ToolStripProgressBar()
         Me.StatusStrip1.SuspendLayout()
         Me.MenuStrip1.SuspendLayout()
@@ -289,13 +289,13 @@ Partial Class DAVerzeugen
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents SaveFileDlg As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents dgvDAV As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvDAV As DAVGrid
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents Button5 As System.Windows.Forms.Button
-    Friend WithEvents dgvKopfdaten As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvKopfdaten As DAVGrid
     Friend WithEvents PgbStatus As ToolStripProgressBar
 End Class

@@ -233,9 +233,6 @@ Public Class DAVerzeugen
             Dim arZeile() As String = CStr(Clipboard.GetDataObject.GetData(DataFormats.Text)).Split(NewLine, StringSplitOptions.RemoveEmptyEntries)
             Dim arTab() As String
             Dim newRow As DataRow
-            ' Mono's DataGridView misses a row added to an empty table while its new-row
-            ' placeholder is shown, so the placeholder is off during the paste.
-            dgvDAV.AllowUserToAddRows = False
 
             For i = 0 To arZeile.Length - 1
                 ' Each line needs at least ten tab-separated fields, and extra fields are ignored.
@@ -258,7 +255,6 @@ Public Class DAVerzeugen
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        dgvDAV.AllowUserToAddRows = True
 
     End Sub
 
