@@ -84,6 +84,19 @@ Public Class DAVerzeugenTests
                       "#--------------------------------------------------------------------------------------",
                       "D 1234                                32415000.25     5720000.500     54.321Rest bleibt"}, File.ReadAllLines(dav))
         Assert.Contains("32415000.25", File.ReadAllText(Path.Combine(Application.StartupPath, "DAV.xml")))
+        ' Files saved without a schema leave out the elements of empty cells, which then load as DBNull.
+        File.WriteAllText(Path.Combine(Application.StartupPath, "Kopfdaten.xml"), "<NewDataSet><Kopfdaten><Bezeichnung>Projekt</Bezeichnung><Text>Kanal Nord</Text></Kopfdaten><Kopfdaten><Bezeichnung>Datum</Bezeichnung></Kopfdaten></NewDataSet>")
+        File.WriteAllText(Path.Combine(Application.StartupPath, "DAV.xml"), "<NewDataSet><DAV><A1>D</A1><A2>1</A2><B1>2</B1><B2>3</B2><C1>4</C1><C2>5</C2><D>0</D><E>6</E><F>1</F><G>7</G></DAV><DAV><A1>G</A1><A2>8</A2></DAV></NewDataSet>")
+        Restart()
+        Dim dav2 = Ui.TempFile(".dav")
+        Ui.Run(Sub()
+                   Ui.Answer(Ui.FileName(dav2), Ui.Click("OK"))
+                   Form.Button1.PerformClick()
+                   Assert.EndsWith(": DAV erstellt", Ui.Seen.Last())
+               End Sub)
+        Assert.Equal({"#Kanal Nord", "#", "#--------------------------------------------------------------------------------------",
+                      "D 1              2               3              4              50         617",
+                      "G 8                                                                         "}, File.ReadAllLines(dav2))
     End Sub
 
     <Fact>

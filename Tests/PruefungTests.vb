@@ -76,7 +76,10 @@ Public Class PruefungTests
                    Log.lsbFormat.Items.Add(":-( Zeile 00001: x")
                    Log.lsbInhalt.Items.Add(":-( !! Zeile 00001: y")
                    Ui.Answer(Ui.Click("Yes"), Ui.FileName(inhalt), Ui.Click("Yes"), Ui.FileName(format), Ui.Click("Yes"), Ui.FileName(text), Ui.FileName(file))
-                   Main.mnuDateiOpen.PerformClick()
+                   ' Another program holds the file open and lets others only read it.
+                   Using held As New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.Read)
+                       Main.mnuDateiOpen.PerformClick()
+                   End Using
                    Assert.Equal({"# Kopf", Good, Bad, Good, ""}, Dav.Lines)
                    Assert.Equal({":-( Zeile 00003: Die Deckelnummer fehlt!"}, Log.lsbFormat.Items.Cast(Of String))
                    Assert.Equal({":-( !! Zeile 00004: Punkt D;1;; ist schon vorhanden"}, Log.lsbInhalt.Items.Cast(Of String))
@@ -97,6 +100,13 @@ Public Class PruefungTests
                    Log.lsbInhalt.SelectedIndex = 0
                    Assert.Equal(Good, Dav.SelectedText)
                    Assert.Equal(Dav.Text.LastIndexOf(Good), Dav.SelectionStart)
+                   ' Once the user has deleted lines, a finding past the end selects nothing.
+                   Dav.Text = Good
+                   Log.lsbFormat.Items.Add(Msg(3, "x"))
+                   Log.lsbFormat.SelectedIndex = 1
+                   Log.lsbInhalt.Items.Add(":-( !! Zeile 00003: y")
+                   Log.lsbInhalt.SelectedIndex = 1
+                   Assert.Equal(0, Dav.SelectionLength)
                End Sub)
     End Sub
 

@@ -42,6 +42,7 @@ Public Class DAVerzeugen
         KopfdatenSchreiben()
         DatenSchreiben()
 
+        Dim swr As StreamWriter = Nothing
         Try
             PgbStatus.Value = 0
             If SaveFileDlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
@@ -51,7 +52,7 @@ Public Class DAVerzeugen
                 Dim sec As String = SaveFileDlg.FileName
                 ' False overwrites an existing file. Encoding.Default is the system ANSI code page
                 ' on .NET Framework.
-                Dim swr As New StreamWriter(sec, False, System.Text.Encoding.Default)
+                swr = New StreamWriter(sec, False, System.Text.Encoding.Default)
                 Dim sZeile As String
                 Dim s_A1, s_A2, s_B1, s_B2, s_C1, s_C2, s_D, s_E, s_F, s_G As String
                 Dim KopfSpalte1 As String
@@ -61,8 +62,10 @@ Public Class DAVerzeugen
                 ' The bound grid ends with the empty new-row placeholder, so the last real row is
                 ' Count - 2.
                 For i = 0 To AnzahlZeilenKopfdaten - 2
-                    KopfSpalte1 = dgvKopfdaten.Rows(i).Cells(0).Value
-                    KopfSpalte2 = dgvKopfdaten.Rows(i).Cells(1).Value
+                    ' A cell left empty, or an element missing in the XML, holds DBNull, which
+                    ' Convert.ToString turns into "".
+                    KopfSpalte1 = Convert.ToString(dgvKopfdaten.Rows(i).Cells(0).Value)
+                    KopfSpalte2 = Convert.ToString(dgvKopfdaten.Rows(i).Cells(1).Value)
                     ' Only the second column is exported, prefixed with "#" so it reads as a
                     ' comment line.
                     KopfZeile = "#" & KopfSpalte2
@@ -91,16 +94,16 @@ Public Class DAVerzeugen
                     PgbStatus.Value = StatusProzent
                     Me.Update()
 
-                    s_A1 = Trim(dgvDAV.Rows(i).Cells(0).Value)
-                    s_A2 = Trim(dgvDAV.Rows(i).Cells(1).Value)
-                    s_B1 = Trim(dgvDAV.Rows(i).Cells(2).Value)
-                    s_B2 = Trim(dgvDAV.Rows(i).Cells(3).Value)
-                    s_C1 = Trim(dgvDAV.Rows(i).Cells(4).Value)
-                    s_C2 = Trim(dgvDAV.Rows(i).Cells(5).Value)
-                    s_D = Trim(dgvDAV.Rows(i).Cells(6).Value)
-                    s_E = Trim(dgvDAV.Rows(i).Cells(7).Value)
-                    s_F = Trim(dgvDAV.Rows(i).Cells(8).Value)
-                    s_G = Trim(dgvDAV.Rows(i).Cells(9).Value)
+                    s_A1 = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(0).Value))
+                    s_A2 = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(1).Value))
+                    s_B1 = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(2).Value))
+                    s_B2 = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(3).Value))
+                    s_C1 = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(4).Value))
+                    s_C2 = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(5).Value))
+                    s_D = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(6).Value))
+                    s_E = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(7).Value))
+                    s_F = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(8).Value))
+                    s_G = Trim(Convert.ToString(dgvDAV.Rows(i).Cells(9).Value))
 
                     ' Fixed-width layout: widths 2,15,15,2,15,15,1,10,1, giving 76 characters
                     ' before the unbounded last field. The first three fields are left-aligned;
@@ -166,6 +169,8 @@ Public Class DAVerzeugen
                 MsgBox("DAV erstellt")
             End If
         Catch ex As Exception
+            ' The writer is closed, so the part written so far is not left locked.
+            If swr IsNot Nothing Then swr.Close()
             MsgBox(ex.Message)
         End Try
 

@@ -16,7 +16,7 @@ Public Class frmFehlerauflistung
 
     ''' <summary>
     ''' Needs a 1-based line number in the five characters from position 11; non-numeric text makes
-    ''' CInt throw.
+    ''' CInt throw. A line that the text no longer has is not selected.
     ''' </summary>
     Private Sub lsbFormat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsbFormat.SelectedIndexChanged
         Dim Zeilennr As Integer
@@ -26,6 +26,8 @@ Public Class frmFehlerauflistung
         'In der Meldung befindet sich ab 11. Stelle die Zeilennummer (5).
         '"Zeile XXXXX: ..."
         Zeilennr = CInt(Mid(lsbFormat.GetItemText(lsbFormat.SelectedItem), 11, 5))
+        'Nach dem Bearbeiten kann die Zeile fehlen; dann wird sie nicht markiert.
+        If Zeilennr > frmMain.oFormDAV.rtbDAV.Lines.Length Then Exit Sub
 
         'Zeichen vom Anfang bis zur Zeile berechnen (auch CR + LF jeder Zeile)
         For x = 0 To Zeilennr - 2
@@ -49,6 +51,8 @@ Public Class frmFehlerauflistung
         'In der Meldung befindet sich ab 14. Stelle die Zeilennummer (5).
         '"Der Inhalt der Zeile XXXXX: ..."
         Zeilennr = CInt(Mid(lsbInhalt.GetItemText(lsbInhalt.SelectedItem), 14, 5))
+        'Nach dem Bearbeiten kann die Zeile fehlen; dann wird sie nicht markiert.
+        If Zeilennr > frmMain.oFormDAV.rtbDAV.Lines.Length Then Exit Sub
 
         'Zeichen vom Anfang bis zur Zeile berechnen (auch CR + LF jeder Zeile)
         For x = 0 To Zeilennr - 2

@@ -185,8 +185,9 @@ Public Class frmMain
         If dlgOpen.ShowDialog = DialogResult.OK Then
             Try
                 sbpDAVdatei.Text = dlgOpen.FileName
-                ' FileMode.Open fails on a missing file; the error is shown in the catch below.
-                reader = New FileStream(dlgOpen.FileName, FileMode.Open)
+                ' FileMode.Open fails on a missing file; the error is shown in the catch below. The
+                ' file is only read, so a read-only file or one held open by another program opens.
+                reader = New FileStream(dlgOpen.FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 ' Encoding.Default is the system ANSI code page. The save routines write with the
                 ' same encoding, so umlauts come back unchanged.
                 r = New StreamReader(reader, System.Text.Encoding.Default)
