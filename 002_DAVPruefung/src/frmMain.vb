@@ -94,14 +94,14 @@ Public Class frmMain
     Private Sub Save_format()
         Dim dateiname As String
         Dim writer As StreamWriter
-        Dim sTempString As String
+        Dim sZeile As String
         If dlgSaveFormat.ShowDialog = DialogResult.OK Then
             Try
                 dateiname = dlgSaveFormat.FileName
                 ' False overwrites an existing file instead of appending to it.
                 writer = New StreamWriter(dateiname, False, System.Text.Encoding.Default)
-                For Each sTempString In oFormFehler.lsbFormat.Items
-                    writer.WriteLine(sTempString)
+                For Each sZeile In oFormFehler.lsbFormat.Items
+                    writer.WriteLine(sZeile)
                 Next
                 writer.Close()
             Catch myErr As Exception
@@ -113,13 +113,13 @@ Public Class frmMain
     Private Sub Save_inhalt()
         Dim dateiname As String
         Dim writer As StreamWriter
-        Dim sTempString As String
+        Dim sZeile As String
         If dlgSaveInhalt.ShowDialog = DialogResult.OK Then
             Try
                 dateiname = dlgSaveInhalt.FileName
                 writer = New StreamWriter(dateiname, False, System.Text.Encoding.Default)
-                For Each sTempString In oFormFehler.lsbInhalt.Items
-                    writer.WriteLine(sTempString)
+                For Each sZeile In oFormFehler.lsbInhalt.Items
+                    writer.WriteLine(sZeile)
                 Next
                 writer.Close()
             Catch myErr As Exception
@@ -131,15 +131,15 @@ Public Class frmMain
     Private Sub Save_DAV()
         Dim dateiname As String
         Dim writer As StreamWriter
-        Dim sTempString As String
+        Dim sZeile As String
         If dlgSaveDAV.ShowDialog = DialogResult.OK Then
             Try
                 dateiname = dlgSaveDAV.FileName
                 writer = New StreamWriter(dateiname, False, System.Text.Encoding.Default)
                 ' Only the plain text of the lines is written. Colours are lost, and WriteLine
                 ' ends every line with CRLF although the view uses LF.
-                For Each sTempString In oFormDAV.rtbDAV.Lines
-                    writer.WriteLine(sTempString)
+                For Each sZeile In oFormDAV.rtbDAV.Lines
+                    writer.WriteLine(sZeile)
                 Next
                 writer.Close()
             Catch myErr As Exception
@@ -214,7 +214,7 @@ Public Class frmMain
     ''' fields required for its point type, writes findings to the format log, and appends the line
     ''' to the DAV view in black, orange or red.
     ''' </summary>
-    Private Sub Pruefen(ByVal temp As String, ByVal sNrListe As ArrayList, ByVal iZeile As Integer)
+    Private Sub Pruefen(ByVal sZeile As String, ByVal sNrListe As ArrayList, ByVal iZeile As Integer)
         Dim sZeilenart, sDeckelNummer, sPunktNummer1, sFachInfo As String
         Dim sXKoord, sYKoord, sLageGenauigk, sHoehe, sHoehenGenauigk As String
         Dim iFehlerFormat As Integer
@@ -228,11 +228,11 @@ Public Class frmMain
         ' For example, a D line with only a first number gives "D;1234;;". Coordinates and height
         ' are not part of the key, so the same numbers with other coordinates still count as a
         ' duplicate.
-        sNrListeSuchwort = Trim(Mid(temp, 1, 2)) + ";" + Trim(Mid(temp, 3, 15)) + ";" + Trim(Mid(temp, 18, 15)) + ";" + Trim(Mid(temp, 33, 2))
+        sNrListeSuchwort = Trim(Mid(sZeile, 1, 2)) + ";" + Trim(Mid(sZeile, 3, 15)) + ";" + Trim(Mid(sZeile, 18, 15)) + ";" + Trim(Mid(sZeile, 33, 2))
 
         ' Only these point types enter the duplicate list; comment lines and unknown types are
         ' never compared.
-        Select Case Trim(Mid(temp, 1, 2))
+        Select Case Trim(Mid(sZeile, 1, 2))
             Case "D", "G", "S", "M", "A", "Z", "B", "ZZ", "AP", "GA"
                 ' sNrListe lives for the whole file, so each point line is compared with every
                 ' earlier key. The first occurrence is kept and every later one is reported with
@@ -259,22 +259,22 @@ Public Class frmMain
         ' 35-49, Y 50-64, position accuracy 65, height 66-75, height accuracy 76. Mid returns a
         ' shorter or empty string on a short line instead of failing, so missing columns show up
         ' as empty fields.
-        sZeilenart = Trim(Mid(temp, 1, 2))
-        sDeckelNummer = Trim(Mid(temp, 3, 15))
-        sPunktNummer1 = Trim(Mid(temp, 18, 15))
-        sFachInfo = Trim(Mid(temp, 33, 2))
+        sZeilenart = Trim(Mid(sZeile, 1, 2))
+        sDeckelNummer = Trim(Mid(sZeile, 3, 15))
+        sPunktNummer1 = Trim(Mid(sZeile, 18, 15))
+        sFachInfo = Trim(Mid(sZeile, 33, 2))
 
         ' CDbl reads the current culture, so the file's decimal point is turned into a comma, the
         ' decimal separator of a German culture.
-        sXKoord = (Trim(Mid(temp, 35, 15)).Replace(".", ","))
+        sXKoord = (Trim(Mid(sZeile, 35, 15)).Replace(".", ","))
         ' Inner spaces are dropped as well, e.g. "32 415 000.25" becomes "32415000,25".
         sXKoord = sXKoord.Replace(" ", "")
-        sYKoord = (Trim(Mid(temp, 50, 15)).Replace(".", ","))
+        sYKoord = (Trim(Mid(sZeile, 50, 15)).Replace(".", ","))
         sYKoord = sYKoord.Replace(" ", "")
-        sLageGenauigk = Trim(Mid(temp, 65, 1))
-        sHoehe = (Trim(Mid(temp, 66, 10)).Replace(".", ","))
+        sLageGenauigk = Trim(Mid(sZeile, 65, 1))
+        sHoehe = (Trim(Mid(sZeile, 66, 10)).Replace(".", ","))
         sHoehe = sHoehe.Replace(" ", "")
-        sHoehenGenauigk = Trim(Mid(temp, 76, 1))
+        sHoehenGenauigk = Trim(Mid(sZeile, 76, 1))
         ' A failed CDbl leaves the value at 0, which is also outside every range below. So a
         ' non-numeric field is logged twice, as "keine Zahl" plus "ausserhalb", and an empty one
         ' as "keine Zahl" plus "fehlt".
@@ -357,13 +357,13 @@ Public Class frmMain
                 ' line takes it, and each line ends with a bare vbLf.
                 If iFehlerFormat = 0 And iFehlerLage = 0 Then
                     oFormDAV.rtbDAV.SelectionColor = Color.Black
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 ElseIf iFehlerFormat = 0 And iFehlerLage <> 0 Then
                     oFormDAV.rtbDAV.SelectionColor = Color.Orange
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 Else
                     oFormDAV.rtbDAV.SelectionColor = Color.Red
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 End If
                 '--------------------------------------------------------------------
             Case "A" '2deckel + vermessungselemente
@@ -437,13 +437,13 @@ Public Class frmMain
                 End If
                 If iFehlerFormat = 0 And iFehlerLage = 0 Then
                     oFormDAV.rtbDAV.SelectionColor = Color.Black
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 ElseIf iFehlerFormat = 0 And iFehlerLage <> 0 Then
                     oFormDAV.rtbDAV.SelectionColor = Color.Orange
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 Else
                     oFormDAV.rtbDAV.SelectionColor = Color.Red
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 End If
                 '--------------------------------------------------------------------
             Case "S", "Z" '2deckel(3ter) + vermessungselemente
@@ -521,13 +521,13 @@ Public Class frmMain
                 End If
                 If iFehlerFormat = 0 And iFehlerLage = 0 Then
                     oFormDAV.rtbDAV.SelectionColor = Color.Black
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 ElseIf iFehlerFormat = 0 And iFehlerLage <> 0 Then
                     oFormDAV.rtbDAV.SelectionColor = Color.Orange
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 Else
                     oFormDAV.rtbDAV.SelectionColor = Color.Red
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 End If
                 '--------------------------------------------------------------------
             Case "B" '3deckel + vermessungselemente
@@ -585,35 +585,34 @@ Public Class frmMain
                 End If
                 If iFehlerFormat = 0 And iFehlerLage = 0 Then
                     oFormDAV.rtbDAV.SelectionColor = Color.Black
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 ElseIf iFehlerFormat = 0 And iFehlerLage <> 0 Then
                     oFormDAV.rtbDAV.SelectionColor = Color.Orange
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 Else
                     oFormDAV.rtbDAV.SelectionColor = Color.Red
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                 End If
                 '--------------------------------------------------------------------
             Case Else
                 ' Only column 1 is looked at: "#" there marks a comment line, which is shown black
                 ' and skips every check. A blank line ends up below and is marked red.
-                If Trim(Mid(temp, 1, 1)) = "#" Then 'bisher ausschließlich kommentarzeilen erlaubt
+                If Trim(Mid(sZeile, 1, 1)) = "#" Then 'bisher ausschließlich kommentarzeilen erlaubt
                     oFormDAV.rtbDAV.SelectionColor = Color.Black
-                    oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                    oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
                     Exit Sub
                 End If
                 ' The wrong type is logged and the line turns red, but no field of it is checked.
                 oFormFehler.lsbFormat.Items.Add(":-( Zeile " + Format(iZeile, "00000") + ": Falsche Punktartdeklaration!(nur D, G, M, A, Z, S, B, ZZ, AP, GA oder # erlaubt)")
                 oFormDAV.rtbDAV.SelectionColor = Color.Red
-                oFormDAV.rtbDAV.AppendText(temp + vbLf)
+                oFormDAV.rtbDAV.AppendText(sZeile + vbLf)
         End Select
     End Sub
 
     Private Sub tbMain_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbMain.ButtonClick
         ' Dispatch is by button caption, so these strings must match the Text values set in the
         ' designer exactly.
-        Dim sTempButton As String = e.Button.Text
-        Select Case sTempButton
+        Select Case e.Button.Text
             Case "DAV öffnen"
                 open()
             Case "Formatfehlerliste Speichern"
