@@ -21,10 +21,10 @@ Public Class frmFehlerauflistung
     Private Sub lsbFormat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsbFormat.SelectedIndexChanged
         Dim Zeilennr As Integer
         Dim Zeichenanzahl As Integer
-        Dim Zeilenanzahl As Integer
+        Dim Zeilenlaenge As Integer
         Dim x As Integer
         'In der Meldung befindet sich ab 11. Stelle die Zeilennummer (5).
-        '"Zeile XXXXX: ..."
+        '":-( Zeile XXXXX: ..."
         Zeilennr = CInt(Mid(lsbFormat.GetItemText(lsbFormat.SelectedItem), 11, 5))
         'Nach dem Bearbeiten kann die Zeile fehlen; dann wird sie nicht markiert.
         If Zeilennr > frmMain.oFormDAV.rtbDAV.Lines.Length Then Exit Sub
@@ -35,9 +35,9 @@ Public Class frmFehlerauflistung
         Next
 
         'Zeichenanzahl der Zeile
-        Zeilenanzahl = frmMain.oFormDAV.rtbDAV.Lines(Zeilennr - 1).Length
+        Zeilenlaenge = frmMain.oFormDAV.rtbDAV.Lines(Zeilennr - 1).Length
 
-        frmMain.oFormDAV.rtbDAV.Select(Zeichenanzahl, Zeilenanzahl) 'Die Zeile markieren
+        frmMain.oFormDAV.rtbDAV.Select(Zeichenanzahl, Zeilenlaenge) 'Die Zeile markieren
     End Sub
 
     ''' <summary>
@@ -46,10 +46,10 @@ Public Class frmFehlerauflistung
     Private Sub lsbInhalt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsbInhalt.SelectedIndexChanged
         Dim Zeilennr As Integer
         Dim Zeichenanzahl As Integer
-        Dim Zeilenanzahl As Integer
+        Dim Zeilenlaenge As Integer
         Dim x As Integer
         'In der Meldung befindet sich ab 14. Stelle die Zeilennummer (5).
-        '"Der Inhalt der Zeile XXXXX: ..."
+        '":-( !! Zeile XXXXX: ..."
         Zeilennr = CInt(Mid(lsbInhalt.GetItemText(lsbInhalt.SelectedItem), 14, 5))
         'Nach dem Bearbeiten kann die Zeile fehlen; dann wird sie nicht markiert.
         If Zeilennr > frmMain.oFormDAV.rtbDAV.Lines.Length Then Exit Sub
@@ -60,9 +60,9 @@ Public Class frmFehlerauflistung
         Next
 
         'Zeichenanzahl der Zeile
-        Zeilenanzahl = frmMain.oFormDAV.rtbDAV.Lines(Zeilennr - 1).Length
+        Zeilenlaenge = frmMain.oFormDAV.rtbDAV.Lines(Zeilennr - 1).Length
 
-        frmMain.oFormDAV.rtbDAV.Select(Zeichenanzahl, Zeilenanzahl) 'Die Zeile markieren
+        frmMain.oFormDAV.rtbDAV.Select(Zeichenanzahl, Zeilenlaenge) 'Die Zeile markieren
 
     End Sub
 
