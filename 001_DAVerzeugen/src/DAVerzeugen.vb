@@ -49,13 +49,11 @@ Public Class DAVerzeugen
                 Dim AnzahlZeilenDav As Integer = dgvDAV.Rows.Count
                 Dim AnzahlZeilenKopfdaten As Integer = dgvKopfdaten.Rows.Count
                 Dim StatusProzent As Integer
-                Dim sec As String = SaveFileDlg.FileName
                 ' False overwrites an existing file. Encoding.Default is the system ANSI code page
                 ' on .NET Framework.
-                swr = New StreamWriter(sec, False, System.Text.Encoding.Default)
+                swr = New StreamWriter(SaveFileDlg.FileName, False, System.Text.Encoding.Default)
                 Dim sZeile As String
                 Dim s_A1, s_A2, s_B1, s_B2, s_C1, s_C2, s_D, s_E, s_F, s_G As String
-                Dim KopfSpalte1 As String
                 Dim KopfSpalte2 As String
                 Dim KopfZeile As String
 
@@ -64,7 +62,6 @@ Public Class DAVerzeugen
                 For i = 0 To AnzahlZeilenKopfdaten - 2
                     ' A cell left empty, or an element missing in the XML, holds DBNull, which
                     ' Convert.ToString turns into "".
-                    KopfSpalte1 = Convert.ToString(dgvKopfdaten.Rows(i).Cells(0).Value)
                     KopfSpalte2 = Convert.ToString(dgvKopfdaten.Rows(i).Cells(1).Value)
                     ' Only the second column is exported, prefixed with "#" so it reads as a
                     ' comment line.
